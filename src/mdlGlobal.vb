@@ -1,0 +1,65 @@
+Imports Office = Microsoft.Office.Core
+
+Module mdlGlobal
+    Public sh As Microsoft.Office.Tools.Excel.Worksheet
+    ''' <summary>
+    ''' All three are String; the two arrays are two-dimensional and start as Nothing.
+    ''' </summary>
+    Public currency_data(,), converted_currency(,), selected_currency As String
+    Public Const url As String = "http://www.xe.com/currencytables/?"
+
+    '
+    'Displays input taskpane
+    '
+    Sub show_conversion_taskpane()
+        Dim uc As System.Windows.Forms.UserControl = New ucCurrencyConversion
+        show_taskpane(uc, "Berechnen", 310)
+    End Sub
+
+    '
+    ' Displays results taskpane
+    '
+    Sub show_output_taskpane()
+        Dim uc As System.Windows.Forms.UserControl = New ucOutput
+        show_taskpane(uc, "Berechnen", 477)
+    End Sub
+
+    '
+    'Helper to make sure all task panes displayed have the same base-properties
+    '
+    Sub show_taskpane(ByRef uc As System.Windows.Forms.UserControl, caption As String, width As Integer)
+        Try
+            Globals.ThisAddIn.Application.ScreenUpdating = False
+
+            ' Each call adds a new pane and overwrites task_pane, so close_task_pane only reaches
+            ' the most recently shown one.
+            task_pane = Globals.ThisAddIn.CustomTaskPanes.Add(uc, caption)
+
+            With task_pane
+                ' The pane is floated first so Height can be set, since a pane docked right does
+                ' not accept a height.
+                .DockPosition = office.MsoCTPDockPosition.msoCTPDockPositionFloating
+                .Height = 500
+                .DockPosition = office.MsoCTPDockPosition.msoCTPDockPositionRight
+                .Width = width
+                .Visible = True
+            End With
+
+            Globals.ThisAddIn.Application.ScreenUpdating = True
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Sub close_task_pane()
+        Try
+            Globals.ThisAddIn.Application.ScreenUpdating = False
+            If Not task_pane Is Nothing Then
+                task_pane.Visible = False
+                task_pane = Nothing
+            End If
+            Globals.ThisAddIn.Application.ScreenUpdating = True
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Module
