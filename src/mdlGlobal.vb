@@ -7,6 +7,7 @@ Module mdlGlobal
     ''' </summary>
     Public currency_data(,), converted_currency(,), selected_currency As String
     Public Const url As String = "http://www.xe.com/currencytables/?"
+    Public task_pane As Microsoft.Office.Tools.CustomTaskPane
 
     '
     'Displays input taskpane
