@@ -84,6 +84,9 @@ Public Class ucCurrencyConversion
 
     Private Sub cboCurrency_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCurrency.SelectedIndexChanged
 
+        ' Rebuilding the list clears every tick, so it comes before the check.
+        load_currency_listview()
+
         If has_selection() = True Then
             If btnOk.Enabled = False Then
                 btnOk.Enabled = True
@@ -91,9 +94,6 @@ Public Class ucCurrencyConversion
         Else
             btnOk.Enabled = False
         End If
-
-        ' Rebuilding the list clears every tick.
-        load_currency_listview()
 
     End Sub
 #End Region
