@@ -49,34 +49,34 @@ Public Class ucOutput
             End If
         Next
 
-        ' Headings are written only when the sheet is created, so a reused sheet keeps its
-        ' existing row-3 headings.
         If ActWkSht Is Nothing Then
             ActWkSht = Globals.ThisAddIn.Application.Worksheets.Add
             ActWkSht.Name = "Currency Table"
-            With ActWkSht.Range("A3")
-                .Value = "Code"
-                .Font.Bold = True
-            End With
-            With ActWkSht.Range("B3")
-                .Value = "Name"
-                .Font.Bold = True
-            End With
-            With ActWkSht.Range("C3")
-                .Font.Bold = True
-                .Value = lvwConversion.Columns(2).Text
-                .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
-            End With
-            With ActWkSht.Range("D3")
-                .Font.Bold = True
-                .Value = lvwConversion.Columns(3).Text
-                .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
-            End With
         Else
             ' Clears from row 4 down to the last filled cell in column A, keeping the title and
             ' the row-3 headings.
             ActWkSht.Range("A4:D" & ActWkSht.Cells(ActWkSht.Rows.Count, 1).End(Excel.XlDirection.xlUp).row).ClearContents
         End If
+
+        ' The headings are written on every run, so a reused sheet names the current base.
+        With ActWkSht.Range("A3")
+            .Value = "Code"
+            .Font.Bold = True
+        End With
+        With ActWkSht.Range("B3")
+            .Value = "Name"
+            .Font.Bold = True
+        End With
+        With ActWkSht.Range("C3")
+            .Font.Bold = True
+            .Value = lvwConversion.Columns(2).Text
+            .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
+        End With
+        With ActWkSht.Range("D3")
+            .Font.Bold = True
+            .Value = lvwConversion.Columns(3).Text
+            .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
+        End With
 
         With ActWkSht.Range("A1")
             .Value = "Currency Table : " & lblCurrency.Text
