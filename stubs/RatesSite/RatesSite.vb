@@ -14,7 +14,7 @@ Module RatesSite
         Dim listener As New Net.HttpListener
         listener.Prefixes.Add("http://*:" & args(0) & "/")
         listener.Start()
-        Console.WriteLine("RatesSite listening on 127.0.0.1:" & args(0))
+        Console.WriteLine("RatesSite listening on port " & args(0) & "; reach it through 127.0.0.1")
         Do
             Dim context = listener.GetContext()
             Dim base = If(context.Request.QueryString("from"), "EUR")
