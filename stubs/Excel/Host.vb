@@ -45,7 +45,9 @@ Public Class ExcelHost
 
     ' One tab a sheet, showing its filled cells; the newest sheet is shown.
     Private Sub ShowSheets()
-        SheetTabs.TabPages.Clear()
+        For Each page In SheetTabs.TabPages.Cast(Of TabPage)().ToArray()
+            page.Dispose()
+        Next
         For Each sheet In Excel.Worksheets
             Dim grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
                                                .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
