@@ -96,6 +96,7 @@ Module mdlGlobal
             Globals.ThisAddIn.Application.ScreenUpdating = False
             If Not task_pane Is Nothing Then
                 task_pane.Visible = False
+                Globals.ThisAddIn.CustomTaskPanes.Remove(task_pane)
                 task_pane = Nothing
             End If
             Globals.ThisAddIn.Application.ScreenUpdating = True

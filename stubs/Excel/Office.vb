@@ -23,15 +23,25 @@ Namespace Microsoft.Office.Tools
         End Sub
     End Class
 
+    ' Holds every pane added, hidden or not, until it is removed.
     Public Class CustomTaskPaneCollection
+        Private ReadOnly panes As New List(Of CustomTaskPane)
+
         Public Function Add(control As UserControl, title As String) As CustomTaskPane
-            Return New CustomTaskPane(control, title)
+            panes.Add(New CustomTaskPane(control, title))
+            Return panes.Last()
         End Function
+
+        ' Takes the pane out and disposes it with its control.
+        Public Sub Remove(pane As CustomTaskPane)
+            panes.Remove(pane)
+            pane.window.Dispose()
+        End Sub
     End Class
 
     ' Shows its control in a window of its own, titled and sized as the pane, while Visible.
     Public Class CustomTaskPane
-        Private ReadOnly window As New Form
+        Friend ReadOnly window As New Form
         Public ReadOnly Property Control As UserControl
         Public Property DockPosition As Global.Microsoft.Office.Core.MsoCTPDockPosition
         Public Property Width As Integer
@@ -53,7 +63,7 @@ Namespace Microsoft.Office.Tools
                     window.ClientSize = New System.Drawing.Size(Width, Height)
                     window.Show()
                 Else
-                    window.Close()
+                    window.Hide()
                 End If
             End Set
         End Property
