@@ -19,33 +19,36 @@ Module mdlGlobal
             .DisplayAlerts = False
         End With
 
-        Dim new_sheet As Microsoft.Office.Interop.Excel.Worksheet
-        Dim last_row, a As Integer
+        Try
+            Dim new_sheet As Microsoft.Office.Interop.Excel.Worksheet
+            Dim last_row, a As Integer
 
-        new_sheet = Globals.ThisAddIn.Application.Worksheets.Add
+            new_sheet = Globals.ThisAddIn.Application.Worksheets.Add
 
-        ' Imports the table of every currency, code in column A and name in column B, below the
-        ' field names in row 1.
-        With new_sheet.QueryTables.Add("URL;" & url, new_sheet.Range("$A$1"))
-            .WebTables = """historicalRateTbl"""
-            .Refresh(BackgroundQuery:=False)
-        End With
+            ' Imports the table of every currency, code in column A and name in column B, below the
+            ' field names in row 1.
+            With new_sheet.QueryTables.Add("URL;" & url, new_sheet.Range("$A$1"))
+                .WebTables = """historicalRateTbl"""
+                .Refresh(BackgroundQuery:=False)
+            End With
 
-        ' The row count is the upper bound, so the last row stays spare, as in converted_currency.
-        last_row = new_sheet.Cells(new_sheet.Rows.Count, 1).End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row
-        ReDim currency_data(last_row - 1, 1)
+            ' The row count is the upper bound, so the last row stays spare, as in converted_currency.
+            last_row = new_sheet.Cells(new_sheet.Rows.Count, 1).End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row
+            ReDim currency_data(last_row - 1, 1)
 
-        For a = 2 To last_row
-            currency_data(a - 2, 0) = new_sheet.Cells(a, 1).Value
-            currency_data(a - 2, 1) = new_sheet.Cells(a, 2).Value
-        Next a
+            For a = 2 To last_row
+                currency_data(a - 2, 0) = new_sheet.Cells(a, 1).Value
+                currency_data(a - 2, 1) = new_sheet.Cells(a, 2).Value
+            Next a
 
-        new_sheet.Delete()
-
-        With Globals.ThisAddIn.Application
-            .DisplayAlerts = True
-            .ScreenUpdating = True
-        End With
+            new_sheet.Delete()
+        Finally
+            ' Turned back on also when the import fails.
+            With Globals.ThisAddIn.Application
+                .DisplayAlerts = True
+                .ScreenUpdating = True
+            End With
+        End Try
 
     End Sub
 

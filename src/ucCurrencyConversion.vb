@@ -65,18 +65,21 @@ Public Class ucCurrencyConversion
             .DisplayAlerts = False
         End With
 
-        selected_currency = ""
-        selected_currency = cboCurrency.Text
+        Try
+            selected_currency = ""
+            selected_currency = cboCurrency.Text
 
-        generate()
+            generate()
 
-        close_task_pane()
-        show_output_taskpane()
-
-        With Globals.ThisAddIn.Application
-            .DisplayAlerts = True
-            .ScreenUpdating = True
-        End With
+            close_task_pane()
+            show_output_taskpane()
+        Finally
+            ' Turned back on also when an Excel call fails.
+            With Globals.ThisAddIn.Application
+                .DisplayAlerts = True
+                .ScreenUpdating = True
+            End With
+        End Try
 
     End Sub
 

@@ -39,73 +39,76 @@ Public Class ucOutput
         Dim indx As Integer
         Dim ActWkSht As Excel.Worksheet = Nothing
 
-        ' Both settings are turned back on at the end of this handler.
+        ' Both settings are turned back on when this handler ends, also when an Excel call fails.
         Globals.ThisAddIn.Application.ScreenUpdating = False
         Globals.ThisAddIn.Application.DisplayAlerts = False
-        For Each wks As Excel.Worksheet In Globals.ThisAddIn.Application.Worksheets
-            If wks.Name = "Currency Table" Then
-                ActWkSht = wks
-                Exit For
+        Try
+            For Each wks As Excel.Worksheet In Globals.ThisAddIn.Application.Worksheets
+                If wks.Name = "Currency Table" Then
+                    ActWkSht = wks
+                    Exit For
+                End If
+            Next
+
+            If ActWkSht Is Nothing Then
+                ActWkSht = Globals.ThisAddIn.Application.Worksheets.Add
+                ActWkSht.Name = "Currency Table"
+            Else
+                ' Clears from row 4 down to the last filled cell in column A, keeping the title and
+                ' the row-3 headings.
+                ActWkSht.Range("A4:D" & ActWkSht.Cells(ActWkSht.Rows.Count, 1).End(Excel.XlDirection.xlUp).row).ClearContents
             End If
-        Next
 
-        If ActWkSht Is Nothing Then
-            ActWkSht = Globals.ThisAddIn.Application.Worksheets.Add
-            ActWkSht.Name = "Currency Table"
-        Else
-            ' Clears from row 4 down to the last filled cell in column A, keeping the title and
-            ' the row-3 headings.
-            ActWkSht.Range("A4:D" & ActWkSht.Cells(ActWkSht.Rows.Count, 1).End(Excel.XlDirection.xlUp).row).ClearContents
-        End If
-
-        ' The headings are written on every run, so a reused sheet names the current base.
-        With ActWkSht.Range("A3")
-            .Value = "Code"
-            .Font.Bold = True
-        End With
-        With ActWkSht.Range("B3")
-            .Value = "Name"
-            .Font.Bold = True
-        End With
-        With ActWkSht.Range("C3")
-            .Font.Bold = True
-            .Value = lvwConversion.Columns(2).Text
-            .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
-        End With
-        With ActWkSht.Range("D3")
-            .Font.Bold = True
-            .Value = lvwConversion.Columns(3).Text
-            .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
-        End With
-
-        With ActWkSht.Range("A1")
-            .Value = "Currency Table : " & lblCurrency.Text
-            .Font.Bold = True
-            .Font.Size = 14
-        End With
-
-        For Each li In lvwConversion.Items
-            ' Each row goes below the last filled cell in column A; A3 holds "Code", so the first
-            ' item lands in row 4.
-            indx = ActWkSht.Cells(ActWkSht.Rows.Count, 1).End(Excel.XlDirection.xlUp).row + 1
-            ActWkSht.Range("A" & indx).Value = li.Text
-            ActWkSht.Range("B" & indx).Value = li.SubItems(1).Text
-            With ActWkSht.Range("C" & indx)
-                .Value = li.SubItems(2).Text
-                .NumberFormat = "#,##0.00000"
+            ' The headings are written on every run, so a reused sheet names the current base.
+            With ActWkSht.Range("A3")
+                .Value = "Code"
+                .Font.Bold = True
+            End With
+            With ActWkSht.Range("B3")
+                .Value = "Name"
+                .Font.Bold = True
+            End With
+            With ActWkSht.Range("C3")
+                .Font.Bold = True
+                .Value = lvwConversion.Columns(2).Text
                 .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
             End With
-            With ActWkSht.Range("D" & indx)
-                .Value = li.SubItems(3).Text
-                .NumberFormat = "#,##0.00000"
+            With ActWkSht.Range("D3")
+                .Font.Bold = True
+                .Value = lvwConversion.Columns(3).Text
                 .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
             End With
-        Next
-        ActWkSht.Range("B3").EntireColumn.AutoFit
-        ActWkSht.Range("C3").EntireColumn.AutoFit
-        ActWkSht.Range("D3").EntireColumn.AutoFit
-        ActWkSht = Nothing
-        Globals.ThisAddIn.Application.DisplayAlerts = True
-        Globals.ThisAddIn.Application.ScreenUpdating = True
+
+            With ActWkSht.Range("A1")
+                .Value = "Currency Table : " & lblCurrency.Text
+                .Font.Bold = True
+                .Font.Size = 14
+            End With
+
+            For Each li In lvwConversion.Items
+                ' Each row goes below the last filled cell in column A; A3 holds "Code", so the first
+                ' item lands in row 4.
+                indx = ActWkSht.Cells(ActWkSht.Rows.Count, 1).End(Excel.XlDirection.xlUp).row + 1
+                ActWkSht.Range("A" & indx).Value = li.Text
+                ActWkSht.Range("B" & indx).Value = li.SubItems(1).Text
+                With ActWkSht.Range("C" & indx)
+                    .Value = li.SubItems(2).Text
+                    .NumberFormat = "#,##0.00000"
+                    .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
+                End With
+                With ActWkSht.Range("D" & indx)
+                    .Value = li.SubItems(3).Text
+                    .NumberFormat = "#,##0.00000"
+                    .HorizontalAlignment = Excel.XlHAlign.xlHAlignRight
+                End With
+            Next
+            ActWkSht.Range("B3").EntireColumn.AutoFit
+            ActWkSht.Range("C3").EntireColumn.AutoFit
+            ActWkSht.Range("D3").EntireColumn.AutoFit
+            ActWkSht = Nothing
+        Finally
+            Globals.ThisAddIn.Application.DisplayAlerts = True
+            Globals.ThisAddIn.Application.ScreenUpdating = True
+        End Try
     End Sub
 End Class
