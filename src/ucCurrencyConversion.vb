@@ -134,7 +134,7 @@ Public Class ucCurrencyConversion
 
         Dim new_sheet As Excel.Worksheet
         Dim download_link As String
-        Dim i As Excel.QueryTable
+        Dim query_table As Excel.QueryTable
 
         new_sheet = Globals.ThisAddIn.Application.Worksheets.Add
 
@@ -148,11 +148,11 @@ Public Class ucCurrencyConversion
         ' in the same order. The date is always the day before today, as yyyy-MM-dd.
         download_link = "http://www.xe.com/currencytables/?from=" & currency_data(cboCurrency.SelectedIndex, 0) & "&date=" & Format(Date.Today.AddDays(-1), "yyyy-MM-dd") & "#"
 
-        i = new_sheet.QueryTables.Add("URL;" & download_link _
-                                        , new_sheet.Range("$A$1") _
-                                        )
+        query_table = new_sheet.QueryTables.Add("URL;" & download_link _
+                                                  , new_sheet.Range("$A$1") _
+                                                  )
 
-        With i
+        With query_table
             .Name = "FOREX"
             .FieldNames = True
             .RowNumbers = False
