@@ -101,7 +101,7 @@ Public Class ucCurrencyConversion
     End Sub
 #End Region
 
-    Private Sub chkSelection_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelection.CheckedChanged
+    Private Sub chkSelection_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelection.CheckedChanged
         Dim item As ListViewItem
         Globals.ThisAddIn.Application.ScreenUpdating = False
         If chkSelection.Checked = True Then
